@@ -229,6 +229,27 @@ Partial Public Class Form1
         Me.Cursor = Cursors.Default
     End Sub
 
+    Function CheckLicense(ByVal Key As String, ByVal IntMode As Boolean) As String
+        'A key is its expiry date, a "-" and a check value: the first eight hex digits of the MD5 of "RAAS" & the date.
+        'International Mode reads the date day first.
+        Dim p As Integer = InStrRev("" & Key, "-")
+        Dim DateText As String = Mid("" & Key, 1, Max(p - 1, 0))
+        Dim Fmt As String = "MM/dd/yyyy"
+        If IntMode Then Fmt = "dd/MM/yyyy"
+        Dim ExpDate As Date
+        Dim Hash() As Byte = MD5.Create().ComputeHash(System.Text.Encoding.ASCII.GetBytes("RAAS" & DateText))
+        If p = 0 Or Not Date.TryParseExact(DateText, Fmt, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, ExpDate) _
+            Or Mid("" & Key, p + 1) <> BitConverter.ToString(Hash).Replace("-", "").Substring(0, 8) Then
+            LinkLabel1.Text = "The license key is invalid."
+            Return "INVALID"
+        ElseIf ExpDate < Today Then
+            LinkLabel1.Text = "The license expired on " & DateText & "."
+            Return "EXPIRED"
+        End If
+        LinkLabel1.Text = "The license is valid until " & DateText & "."
+        Return "OK"
+    End Function
+
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Clipboard.SetDataObject(RichTextBox1.Text)
     End Sub

@@ -3,6 +3,17 @@ Partial Public Class Form1
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'The connection string comes from the registry, and every view opens cn.
+        cs = ReadReg()
+        cn = New System.Data.SqlClient.SqlConnection(cs)
+    End Sub
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

@@ -1,0 +1,47 @@
+' The start: Form1_Load against the stand-in, then login with the seeded administrator.
+Public Class StartTests
+
+    <Fact>
+    Sub IntegratedUserIsWelcomedAtLoad()
+        Reset()
+        Sql("insert into users (userid,type,password,submit,admin,script,approve) values (@0,'Integrated','',1,1,1,1)", Environment.UserName)
+        Using f As RAAS.Form1 = Start()
+            Assert.Equal("Welcome " & Environment.UserName, f.Label42.Text)
+            Assert.False(f.Button13.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub UnknownUserIsAskedToLogIn()
+        Reset()
+        Using f As RAAS.Form1 = Start()
+            Assert.Equal("Please Login.", f.Label43.Text)
+            Assert.False(f.Label42.Visible)
+            Assert.True(f.Button13.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub LoginWithSeededAdministratorAndWithWrongPassword()
+        Reset()
+        Using f As RAAS.Form1 = Start()
+            f.TextBox29.Text = "admin"
+            f.TextBox30.Text = "wrong"
+            f.Button13.PerformClick()
+            Assert.True(f.Label46.Visible)
+            Assert.Equal("Invalid Login.  Please try again.", f.Label46.Text)
+
+            f.TextBox30.Text = "admin"
+            f.Button13.PerformClick()
+            Assert.Equal("Welcome admin", f.Label42.Text)
+            Assert.False(f.Label46.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub StatementMariaDbRefusesReachesTheCallerAsSqlException()
+        Dim ex As SqlException = Assert.Throws(Of SqlException)(Sub() Sql("select nosuchcolumn from users"))
+        Assert.Contains("nosuchcolumn", ex.Message)
+    End Sub
+
+End Class

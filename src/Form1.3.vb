@@ -445,6 +445,19 @@ Partial Public Class Form1
         Me.Search()
     End Sub
 
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If MsgBox("Are you sure you wish to delete ChangeID " & ri & "?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            cn.Open()
+            Dim c As New SqlCommand("delete from sqlchanges where requestsid = @requestsid", cn)
+            c.Parameters.AddWithValue("@requestsid", ri)
+            c.ExecuteNonQuery()
+            cn.Close()
+            GroupBox1.ForeColor = Color.Brown
+            GroupBox1.Text = "No Item Selected"
+            Me.Search()
+        End If
+    End Sub
+
     Private Sub ComboBox10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox10.SelectedIndexChanged
         Me.ComboBox12.Items.Clear()
         Me.ComboBox13.Items.Clear()

@@ -288,6 +288,14 @@ Partial Public Class Form1
         Me.Cursor = Cursors.Default
     End Sub
 
+    Private Sub PictureBox4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox4.MouseHover
+        Me.Cursor = Cursors.Hand
+    End Sub
+
+    Private Sub PictureBox4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox4.MouseLeave
+        Me.Cursor = Cursors.Default
+    End Sub
+
     ''' <summary>
     ''' Admin: only the first eight fields by FOrder fill the eight fixed slots. Later rows are read
     ''' but not shown.
@@ -495,6 +503,28 @@ Partial Public Class Form1
         ' The license is checked with the values now shown, which includes a blank key when
         ' settings has no row.
         Call CheckLicense(TextBox31.Text, CheckBox16.Checked)
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        cn.Open()
+        Dim cmd As New SqlCommand("update settings set LicenseKey = @key, intmode = @intmode", cn)
+        cmd.Parameters.AddWithValue("@key", TextBox31.Text)
+        cmd.Parameters.AddWithValue("@intmode", CheckBox16.Checked)
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        Call CheckLicense(TextBox31.Text, CheckBox16.Checked)
+    End Sub
+
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
+        Help.ShowHelp(Me, System.IO.Path.Combine(Application.StartupPath, "RAAS.htm"))
+    End Sub
+
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
+        MsgBox(Application.ProductName & " " & Application.ProductVersion, MsgBoxStyle.Information, "About")
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        Me.Close()
     End Sub
 
 End Class

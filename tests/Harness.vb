@@ -72,6 +72,13 @@ Module Harness
         Application.DoEvents()
     End Sub
 
+    ' Double-clicks the Approvals grid's row of a ChangeID, as the user opens a change.
+    Sub OpenChange(ByVal f As RAAS.Form1, ByVal id As Integer)
+        Dim t As DataTable = f.DataGrid1.DataSource
+        f.DataGrid1.CurrentRowIndex = t.Rows.IndexOf(t.Select("ChangeID = " & id)(0))
+        Raise(f.DataGrid1, "DoubleClick")
+    End Sub
+
     ' The ChangeIDs that the Approvals grid shows.
     Function GridIDs(ByVal f As RAAS.Form1) As String
         Dim t As DataTable = f.DataGrid1.DataSource

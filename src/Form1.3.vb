@@ -441,7 +441,7 @@ Partial Public Class Form1
         c.ExecuteNonQuery()
         cn.Close()
         GroupBox1.ForeColor = Color.DarkRed
-        GroupBox1.Text = "RequestID " & ri & " - Unapproved"
+        GroupBox1.Text = "ChangeID " & ri & " - Unapproved"
         Me.Search()
     End Sub
 

@@ -46,7 +46,7 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 
 if [ "$mode" = test ]; then
-  dotnet test tests/RAAS.Tests.vbproj -nologo
+  dotnet test tests/RAAS.Tests.vbproj -nologo "${@:2}"
 else
   dotnet build src/RAAS.vbproj -nologo -v q
   (cd src/bin/Debug/net48 && mono RAAS.exe)

@@ -91,7 +91,7 @@ Module Harness
         Return Sql("insert into sqlchanges (Field1Label,Field1Value,Field2Label,Field2Value,SQLText,SubmittedBy,Approved,ApprovedBy) values ('Environment',@0,'Ticket',@1,@2,@3,@4,'');select @@identity", env, ticket, sqlText, by, approved).Rows(0)(0)
     End Function
 
-    ' The input fields Environment (a ComboBox with Dev and Prod) and Ticket (a TextBox).
+    ' The input fields Environment (a ComboBox with the values Dev and Prod) and Ticket (a TextBox).
     Sub AddFields()
         Sql("insert into inputfields (fcaption,ftype,forder,hasvalues) values ('Environment','ComboBox',1,1),('Ticket','TextBox',2,0);" &
             "insert into inputfieldvalues (inputfieldid,fvalue) select id,'Dev' from inputfields where fcaption = 'Environment';" &

@@ -15,12 +15,13 @@ Public Class JobTests
             Assert.Equal("T-0", f.Panel3.Controls("Input2").Text)
             env.Text = "Prod"
             f.Panel3.Controls("Input2").Text = "T-7"
-            f.Panel3.Controls("SQLCommand").Text = "update t set x = 1"
+            Dim longSql As String = "update t set x = '" & New String("x"c, 4001) & "'"
+            f.Panel3.Controls("SQLCommand").Text = longSql
             CType(f.Panel3.Controls("InputButton"), Button).PerformClick()
 
             Dim row As DataRow = Sql("select * from sqlchanges").Rows(0)
             Assert.Equal("Your request was submitted successfully." & vbCrLf & vbCrLf & "Your ChangeID is: " & row("RequestsID"), Shown.Last())
-            Assert.Equal(New Object() {"Environment", "Prod", "Ticket", "T-7", "update t set x = 1", "alice", False},
+            Assert.Equal(New Object() {"Environment", "Prod", "Ticket", "T-7", longSql, "alice", False},
                          {row("Field1Label"), row("Field1Value"), row("Field2Label"), row("Field2Value"), row("SQLText"), row("SubmittedBy"), row("Approved")})
             Assert.True(IsDBNull(row("Field3Label")))
             Assert.Equal("", f.Panel3.Controls("SQLCommand").Text)

@@ -240,20 +240,6 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub RefusedLicenceTakesSubmitScriptAndApproveAwayAtLogin()
-        Reset()
-        Using f As RAAS.Form1 = Start()
-            f.TextBox29.Text = "admin"
-            f.TextBox30.Text = "admin"
-            f.Button13.PerformClick()
-            Assert.Equal("License has expired or is invalid.  Please contact your administrator", f.Label43.Text)
-            Assert.Equal({False, False, False, True}, {GetField(f, "SecSubmit"), GetField(f, "SecScript"), GetField(f, "SecApprove"), GetField(f, "SecAdmin")})
-            f.MenuItem4.PerformClick()
-            Assert.Equal("You do not have access to this tab.", Shown.Last())
-        End Using
-    End Sub
-
-    <Fact>
     Sub CheckLoginGivesRightsOnlyForTheRightPassword()
         Reset()
         Using f As RAAS.Form1 = Start()

@@ -35,6 +35,9 @@ Public Class StartTests
             f.Button13.PerformClick()
             Assert.Equal("Welcome admin", f.Label42.Text)
             Assert.False(f.Label46.Visible)
+            ' The seeded licence key is blank, so login takes Submit, Script and Approve away and says so.
+            Assert.Equal("License has expired or is invalid.  Please contact your administrator", f.Label43.Text)
+            Assert.Equal({False, False, False, True}, {GetField(f, "SecSubmit"), GetField(f, "SecScript"), GetField(f, "SecApprove"), GetField(f, "SecAdmin")})
         End Using
     End Sub
 

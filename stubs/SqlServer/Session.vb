@@ -31,7 +31,8 @@ Class Session
                 End Select
                 msg = ReadMessage(type)
             Loop
-        Catch ex As IOException
+        Catch ex As Exception ' the client went away, or sent what the stand-in does not read: drop the connection
+            If Not TypeOf ex Is IOException Then Console.Error.WriteLine(ex.Message)
         Finally
             If Db IsNot Nothing Then Db.Close()
             Client.Close()
@@ -190,13 +191,12 @@ Class Session
                 Done(body, CUShort(If(i < statements.Count - 1, &H11, &H10)), count)
             Next
             If statements.Count = 0 Then Done(body, 0, 0)
-        Catch ex As Exception When TypeOf ex Is MySqlException Or TypeOf ex Is NotSupportedException
-            Dim number As Integer = If(TypeOf ex Is MySqlException, CType(ex, MySqlException).Number, 50000)
+        Catch ex As MySqlException
             Dim message() As Byte = Encoding.Unicode.GetBytes(ex.Message)
             Dim server() As Byte = BVarChar(Environment.MachineName)
             w.Write(CByte(&HAA))
             w.Write(CUShort(4 + 1 + 1 + 2 + message.Length + server.Length + 1 + 4))
-            w.Write(number)
+            w.Write(ex.Number)
             w.Write(New Byte() {1, 16})
             w.Write(CUShort(ex.Message.Length))
             w.Write(message)

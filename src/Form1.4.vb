@@ -238,7 +238,7 @@ Partial Public Class Form1
         If IntMode Then Fmt = "dd/MM/yyyy"
         Dim ExpDate As Date
         Dim Hash() As Byte = MD5.Create().ComputeHash(System.Text.Encoding.ASCII.GetBytes("RAAS" & DateText))
-        If p = 0 Or Not Date.TryParseExact(DateText, Fmt, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, ExpDate) _
+        If Not Date.TryParseExact(DateText, Fmt, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, ExpDate) _
             Or Mid("" & Key, p + 1) <> BitConverter.ToString(Hash).Replace("-", "").Substring(0, 8) Then
             LinkLabel1.Text = "The license key is invalid."
             Return "INVALID"

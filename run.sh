@@ -12,7 +12,7 @@ port=${RAAS_SQL_PORT:-14330}
 myport=${RAAS_MARIADB_PORT:-13306}
 [ "$mode" = test ] && { port=$((port + 1)); myport=$((myport + 1)); rm -rf "$run"; }
 mkdir -p "$run"
-export MONO_REGISTRY_PATH=$run/registry MONO_IOMAP=all
+export MONO_REGISTRY_PATH=$run/registry
 mycs="Server=127.0.0.1;Port=$myport;Database=raas;User ID=raas;Password=raas;SslMode=None"
 pids=()
 trap 'kill "${pids[@]}" 2>/dev/null || true; wait 2>/dev/null || true' EXIT

@@ -211,23 +211,26 @@ Class Session
     ' COLMETADATA, then a ROW per row: int, bigint, bit, float, datetime or nvarchar(max) by the
     ' column's type in MariaDB. Returns the row count.
     Private Function WriteResults(ByVal w As BinaryWriter, ByVal r As MySqlDataReader) As Long
-        Dim kinds(r.FieldCount - 1) As TypeCode
+        Dim types(r.FieldCount - 1), sizes(r.FieldCount - 1) As Byte
         w.Write(CByte(&H81))
         w.Write(CUShort(r.FieldCount))
         For i As Integer = 0 To r.FieldCount - 1
-            kinds(i) = Type.GetTypeCode(r.GetFieldType(i))
+            Select Case Type.GetTypeCode(r.GetFieldType(i))
+                Case TypeCode.Boolean : types(i) = &H68 : sizes(i) = 1
+                Case TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32 : types(i) = &H26 : sizes(i) = 4
+                Case TypeCode.UInt32, TypeCode.Int64, TypeCode.UInt64 : types(i) = &H26 : sizes(i) = 8
+                Case TypeCode.Single, TypeCode.Double, TypeCode.Decimal : types(i) = &H6D : sizes(i) = 8
+                Case TypeCode.DateTime : types(i) = &H6F : sizes(i) = 8
+                Case Else : types(i) = &HE7
+            End Select
             w.Write(0)
             w.Write(CUShort(1))
-            Select Case kinds(i)
-                Case TypeCode.Boolean : w.Write(New Byte() {&H68, 1})
-                Case TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32 : w.Write(New Byte() {&H26, 4})
-                Case TypeCode.UInt32, TypeCode.Int64, TypeCode.UInt64 : w.Write(New Byte() {&H26, 8})
-                Case TypeCode.Single, TypeCode.Double, TypeCode.Decimal : w.Write(New Byte() {&H6D, 8})
-                Case TypeCode.DateTime : w.Write(New Byte() {&H6F, 8})
-                Case Else
-                    w.Write(New Byte() {&HE7, &HFF, &HFF})
-                    w.Write(Collation)
-            End Select
+            If types(i) = &HE7 Then
+                w.Write(New Byte() {&HE7, &HFF, &HFF})
+                w.Write(Collation)
+            Else
+                w.Write(New Byte() {types(i), sizes(i)})
+            End If
             w.Write(BVarChar(r.GetName(i)))
         Next
         Dim rows As Long = 0
@@ -235,38 +238,30 @@ Class Session
             w.Write(CByte(&HD1))
             For i As Integer = 0 To r.FieldCount - 1
                 Dim v As Object = r.GetValue(i)
-                Select Case kinds(i)
-                    Case TypeCode.Boolean, TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32,
-                         TypeCode.UInt32, TypeCode.Int64, TypeCode.UInt64, TypeCode.Single, TypeCode.Double, TypeCode.Decimal, TypeCode.DateTime
-                        If IsDBNull(v) Then
-                            w.Write(CByte(0))
-                        ElseIf kinds(i) = TypeCode.Boolean Then
-                            w.Write(New Byte() {1, CByte(If(CBool(v), 1, 0))})
-                        ElseIf kinds(i) = TypeCode.DateTime Then
+                If types(i) = &HE7 Then ' PLP: total length, one chunk, a zero chunk
+                    If IsDBNull(v) Then
+                        w.Write(-1L)
+                    Else
+                        Dim data() As Byte = Encoding.Unicode.GetBytes(Convert.ToString(v))
+                        w.Write(CLng(data.Length))
+                        If data.Length > 0 Then w.Write(data.Length) : w.Write(data)
+                        w.Write(0)
+                    End If
+                ElseIf IsDBNull(v) Then
+                    w.Write(CByte(0))
+                Else
+                    w.Write(sizes(i))
+                    Select Case types(i)
+                        Case &H68 : w.Write(CBool(v))
+                        Case &H6D : w.Write(Convert.ToDouble(v))
+                        Case &H6F
                             Dim d As Date = CDate(v)
-                            w.Write(CByte(8))
                             w.Write(CInt((d.Date - New Date(1900, 1, 1)).TotalDays))
                             w.Write(CUInt(Math.Round(d.TimeOfDay.TotalMilliseconds * 0.3)))
-                        ElseIf kinds(i) = TypeCode.Single Or kinds(i) = TypeCode.Double Or kinds(i) = TypeCode.Decimal Then
-                            w.Write(CByte(8))
-                            w.Write(Convert.ToDouble(v))
-                        ElseIf kinds(i) = TypeCode.Int32 Or kinds(i) < TypeCode.Int32 Then
-                            w.Write(CByte(4))
-                            w.Write(Convert.ToInt32(v))
-                        Else
-                            w.Write(CByte(8))
-                            w.Write(Convert.ToInt64(v))
-                        End If
-                    Case Else ' PLP: total length, one chunk, a zero chunk
-                        If IsDBNull(v) Then
-                            w.Write(-1L)
-                        Else
-                            Dim data() As Byte = Encoding.Unicode.GetBytes(Convert.ToString(v))
-                            w.Write(CLng(data.Length))
-                            If data.Length > 0 Then w.Write(data.Length) : w.Write(data)
-                            w.Write(0)
-                        End If
-                End Select
+                        Case Else
+                            If sizes(i) = 4 Then w.Write(Convert.ToInt32(v)) Else w.Write(Convert.ToInt64(v))
+                    End Select
+                End If
             Next
             rows += 1
         Loop

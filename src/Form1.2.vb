@@ -136,7 +136,13 @@ Partial Public Class Form1
         MySqlDataAdapter = New SqlDataAdapter(SqlStr & SqlStrNext.Substring(0, Len(SqlStrNext) - 1) _
             & ",sqltext as 'SQL',approved as 'Approved' from sqlchanges " & Wh, cn)  ' optimally, (xxfieldxx) does not contain ,
         DS = New DataSet()
-        MySqlDataAdapter.Fill(DS)
+        Try
+            MySqlDataAdapter.Fill(DS)
+        Catch ex As SqlException
+            cn.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         DataGrid1.DataSource = DS.Tables(0)
         cn.Close()
         DataGrid1.CaptionText = "Change Requests " + Wh.Replace("<> 1", "is False")
@@ -197,7 +203,13 @@ Partial Public Class Form1
 
         cn.Open()
         MySqlCommand.Connection = cn
-        MySqlCommand.ExecuteNonQuery()
+        Try
+            MySqlCommand.ExecuteNonQuery()
+        Catch ex As SqlException
+            cn.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         cn.Close()
 
         Search()
@@ -472,7 +484,13 @@ Partial Public Class Form1
         'Open connection - insert values - execute command - close connection
         cn.Open()
         mycmd.Connection = cn
-        MyIdentity = mycmd.ExecuteScalar
+        Try
+            MyIdentity = mycmd.ExecuteScalar
+        Catch ex As SqlException
+            cn.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         cn.Close()
 
         MsgBox("Your request was submitted successfully." & vbCrLf & vbCrLf & _

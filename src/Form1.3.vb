@@ -326,6 +326,7 @@ Partial Public Class Form1
         cn.Close()
     End Sub
     Private hasVals As Boolean
+    Private hasVals2, hasVals3, hasVals4 As Boolean ' the Dataview's filter rows two to four; hasVals is row one's
     Public Sub Search()
 
         Dim s1 As String
@@ -346,7 +347,8 @@ Partial Public Class Form1
             BindGrid("where SQLText like '%" & Replace(TextBox17.Text, "'", "''") & "%' and " & s1)
         Else
             Dim scnt As Integer
-            Dim xf As String
+            ' A caption that the newest change does not carry maps to no column: NULL matches no change.
+            Dim xf As String = "NULL"
             Dim cm As SqlCommand
             scnt = 1
             cn.Open()
@@ -355,7 +357,7 @@ Partial Public Class Form1
             Dim dr As SqlDataReader
             dr = cm.ExecuteReader
             dr.Read()
-            Do While scnt <> 9
+            Do While scnt <> 9 And dr.HasRows
                 If Not IsDBNull(dr("Field" & CStr(scnt) & "Label")) Then
                     If dr("Field" & CStr(scnt) & "Label") = ComboBox9.Text Then
                         xf = "Field" & CStr(scnt) & "Value"
@@ -429,7 +431,7 @@ Partial Public Class Form1
         c.ExecuteNonQuery()
         cn.Close()
         GroupBox1.ForeColor = Color.DarkGreen
-        GroupBox1.Text = GroupBox1.Text.Substring(0, Len(GroupBox1.Text) - 10) & "Approved by " & Userid
+        GroupBox1.Text = GroupBox1.Text.Substring(0, InStrRev(GroupBox1.Text, " - ") + 2) & "Approved by " & Userid
         Me.Search()
 
     End Sub

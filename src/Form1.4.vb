@@ -70,13 +70,16 @@ Partial Public Class Form1
             Dim cmd As New SqlCommand("select * from sqlchanges where requestsid = (select max(requestsid) from sqlchanges)", cn)
             Dim dr As SqlDataReader = cmd.ExecuteReader
             Dim cnt As Integer
-            dr.Read()
-            For cnt = 1 To 8
-                If dr("field" & cnt & "label") = nm Then
-                    GetColName = "Field" & cnt & "Value"
-                    Exit For
-                End If
-            Next
+            ' A caption that the newest change does not carry maps to no column: NULL matches no change.
+            GetColName = "NULL"
+            If dr.Read() Then
+                For cnt = 1 To 8
+                    If Not IsDBNull(dr("field" & cnt & "label")) AndAlso dr("field" & cnt & "label") = nm Then
+                        GetColName = "Field" & cnt & "Value"
+                        Exit For
+                    End If
+                Next
+            End If
             cn.Close()
         End If
     End Function
@@ -198,7 +201,14 @@ Partial Public Class Form1
         sqlProd = sqlProd + "-- Script Criteria: " & tempStr & vbCrLf & vbCrLf
         Dim SelectDR As SqlDataReader
         cn.Open()
-        SelectDR = SelectCmd.ExecuteReader
+        Try
+            SelectDR = SelectCmd.ExecuteReader
+        Catch ex As SqlException
+            cn.Close()
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         sqlProd = sqlProd + "Print 'RAAS Script Starting'" & vbCrLf & "Go" & vbCrLf & vbCrLf
         Do While SelectDR.Read()
             sqlProd = sqlProd + "Print 'ChangeID: " & SelectDR("RequestsID") & "'" & vbCrLf & "Go" & vbCrLf & vbCrLf
@@ -272,7 +282,13 @@ Partial Public Class Form1
         Else
             cmd.Parameters.Add("@p", TextBox21.Text)
         End If
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch ex As SqlException
+            cn.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         cn.Close()
         MsgBox("User was added successfully.", MsgBoxStyle.Information, "New User Added")
     End Sub

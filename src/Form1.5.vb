@@ -22,7 +22,13 @@ Partial Public Class Form1
             cmd.Parameters.Add("@p", TextBox22.Text)
         End If
         cmd.Parameters.AddWithValue("@u", ComboBox16.Text)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch ex As SqlException
+            cn.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         cn.Close()
 
         MsgBox("User was updatd successfully.", MsgBoxStyle.Information, "User Updated")
@@ -94,11 +100,11 @@ Partial Public Class Form1
         dr2 = cmd.ExecuteReader
 
         If dr2.HasRows = False Then
-            hasVals = False
+            hasVals2 = False
         End If
         While dr2.Read
 
-            hasVals = True
+            hasVals2 = True
             ComboBox18.Items.Add(dr2.Item("FValue"))
             ComboBox23.Items.Add(dr2.Item("FValue"))
         End While
@@ -108,7 +114,7 @@ Partial Public Class Form1
 
     Private Sub ComboBox20_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox20.SelectedIndexChanged
         If ComboBox20.Text = "=" Then
-            If hasVals = True Then
+            If hasVals2 = True Then
                 TextBox23.Visible = False
                 TextBox23.Enabled = False
                 TextBox24.Visible = False
@@ -131,7 +137,7 @@ Partial Public Class Form1
             End If
         End If
         If ComboBox20.Text = "From" Then
-            If hasVals = True Then
+            If hasVals2 = True Then
                 TextBox24.Visible = False
                 TextBox24.Enabled = False
                 TextBox23.Visible = False
@@ -236,6 +242,9 @@ Partial Public Class Form1
             Dim cmd As New SqlCommand("delete from users where userid = @u", cn)
             cmd.Parameters.AddWithValue("@u", ComboBox16.Text)
             cmd.ExecuteNonQuery()
+        Else
+            cn.Close()
+            Exit Sub
         End If
         cn.Close()
         ComboBox15.Text = ""
@@ -370,11 +379,11 @@ Partial Public Class Form1
         dr2 = cmd.ExecuteReader
 
         If dr2.HasRows = False Then
-            hasVals = False
+            hasVals3 = False
         End If
         While dr2.Read
 
-            hasVals = True
+            hasVals3 = True
             ComboBox19.Items.Add(dr2.Item("FValue"))
             ComboBox22.Items.Add(dr2.Item("FValue"))
         End While
@@ -383,7 +392,7 @@ Partial Public Class Form1
 
     Private Sub ComboBox24_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox24.SelectedIndexChanged
         If ComboBox24.Text = "=" Then
-            If hasVals = True Then
+            If hasVals3 = True Then
                 TextBox26.Visible = False
                 TextBox26.Enabled = False
                 TextBox25.Visible = False
@@ -406,7 +415,7 @@ Partial Public Class Form1
             End If
         End If
         If ComboBox24.Text = "From" Then
-            If hasVals = True Then
+            If hasVals3 = True Then
                 TextBox26.Visible = False
                 TextBox26.Enabled = False
                 TextBox25.Visible = False
@@ -492,11 +501,11 @@ Partial Public Class Form1
         dr2 = cmd.ExecuteReader
 
         If dr2.HasRows = False Then
-            hasVals = False
+            hasVals4 = False
         End If
         While dr2.Read
 
-            hasVals = True
+            hasVals4 = True
             ComboBox26.Items.Add(dr2.Item("FValue"))
             ComboBox27.Items.Add(dr2.Item("FValue"))
         End While
@@ -505,7 +514,7 @@ Partial Public Class Form1
 
     Private Sub ComboBox28_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox28.SelectedIndexChanged
         If ComboBox28.Text = "=" Then
-            If hasVals = True Then
+            If hasVals4 = True Then
                 TextBox28.Visible = False
                 TextBox28.Enabled = False
                 TextBox27.Visible = False
@@ -528,7 +537,7 @@ Partial Public Class Form1
             End If
         End If
         If ComboBox28.Text = "From" Then
-            If hasVals = True Then
+            If hasVals4 = True Then
                 TextBox28.Visible = False
                 TextBox28.Enabled = False
                 TextBox27.Visible = False

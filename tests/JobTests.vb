@@ -25,6 +25,15 @@ Public Class JobTests
                          {row("Field1Label"), row("Field1Value"), row("Field2Label"), row("Field2Value"), row("SQLText"), row("SubmittedBy"), row("Approved")})
             Assert.True(IsDBNull(row("Field3Label")))
             Assert.Equal("", f.Panel3.Controls("SQLCommand").Text)
+
+            ' A value too long for its column is refused with the server's message; the next submit goes through.
+            f.Panel3.Controls("Input2").Text = New String("x"c, 256)
+            CType(f.Panel3.Controls("InputButton"), Button).PerformClick()
+            Assert.Contains("Field2Value", Shown.Last())
+            f.Panel3.Controls("Input2").Text = "T-8"
+            CType(f.Panel3.Controls("InputButton"), Button).PerformClick()
+            Assert.StartsWith("Your request was submitted successfully.", Shown.Last())
+            Assert.Equal(2, Sql("select count(*) from sqlchanges").Rows(0)(0))
         End Using
     End Sub
 
@@ -36,6 +45,7 @@ Public Class JobTests
         Dim b As Integer = AddChange("Prod", "T-2", "update x", "bob", False)
         Dim c As Integer = AddChange("Prod", "T-3", "select 3", "alice", True)
         Sql("update sqlchanges set submitdate = '2020-01-02 10:00' where requestsid = @0", c)
+        Sql("insert into inputfields (fcaption,ftype,forder,hasvalues) values ('Region','TextBox',3,0)")
         Using f As RAAS.Form1 = Start()
             Grant(f, "bob", "SecApprove")
             f.MenuItem5.PerformClick()
@@ -48,6 +58,7 @@ Public Class JobTests
                     New String() {"Submit Date", Today.ToString("yyyy-MM-dd"), "1", CStr(a), Nothing},
                     New String() {"SQL Text", "elect", "1", a & "," & c, Nothing},
                     New String() {"Environment", "Prod", "1", CStr(c), "Change Requests where Environment = 'Prod' and  approved is True "},
+                    New String() {"Region", "East", "1", "", Nothing},
                     New String() {"Ticket", "T-2", "0", CStr(b), Nothing}}
                 f.ComboBox9.SelectedItem = t(0)
                 If f.ComboBox17.Visible Then f.ComboBox17.Text = t(1) Else f.TextBox17.Text = t(1)
@@ -76,6 +87,14 @@ Public Class JobTests
             Assert.StartsWith("Update of ChangeID " & a, Shown.Last())
             Dim row As DataRow = Sql("select * from sqlchanges where requestsid = @0", a).Rows(0)
             Assert.Equal(New Object() {"Environment", "Prod", "Ticket", "T-1", "select 2"}, {row("Field1Label"), row("Field1Value"), row("Field2Label"), row("Field2Value"), row("SQLText")})
+
+            f.GroupBox1.Controls("Input2").Text = New String("x"c, 256)
+            CType(f.GroupBox1.Controls("InputButton"), Button).PerformClick()
+            Assert.Contains("Field2Value", Shown.Last())
+            f.GroupBox1.Controls("Input2").Text = "T-2"
+            CType(f.GroupBox1.Controls("InputButton"), Button).PerformClick()
+            Assert.StartsWith("Update of ChangeID " & a, Shown.Last())
+            Assert.Equal("T-2", Sql("select field2value from sqlchanges where requestsid = @0", a).Rows(0)(0))
         End Using
     End Sub
 
@@ -111,9 +130,19 @@ Public Class JobTests
         Dim a As Integer = AddChange("Dev", "T-1", "select 1", "alice", True)
         Dim b As Integer = AddChange("Prod", "T-2", "select 2", "bob", True)
         Dim c As Integer = AddChange("Prod", "T-3", "select 3", "alice", False)
+        Sql("insert into inputfields (fcaption,ftype,forder,hasvalues) values ('Region','TextBox',3,0)")
         Using f As RAAS.Form1 = Start()
             Grant(f, "carol", "SecScript")
             f.MenuItem6.PerformClick()
+            ' A field that the newest change does not carry matches no change.
+            f.ComboBox10.SelectedItem = "Region"
+            f.ComboBox11.SelectedItem = "From"
+            f.TextBox18.Text = "East"
+            f.TextBox19.Text = "West"
+            f.Button9.PerformClick()
+            Assert.DoesNotContain("Print 'ChangeID:", f.RichTextBox1.Text)
+            Assert.Equal(Cursors.Default, f.Cursor)
+
             f.ComboBox10.SelectedItem = "Submitted By"
             f.ComboBox11.SelectedItem = "="
             f.ComboBox12.Text = "alice"
@@ -195,6 +224,8 @@ Public Class JobTests
             f.CheckBox3.Checked = True
             f.Button11.PerformClick()
             Assert.Equal("User was added successfully.", Shown.Last())
+            f.Button11.PerformClick()
+            Assert.Contains("carol", Shown.Last())
             f.TextBox20.Text = "dave"
             f.ComboBox14.SelectedItem = "Windows Integrated"
             f.Button11.PerformClick()
@@ -214,8 +245,19 @@ Public Class JobTests
             f.TextBox22.Text = "pw2"
             f.Button12.PerformClick()
             Assert.Equal(New Object() {"pw2", True}, Sql("select password, script from users where userid = 'carol'").Rows(0).ItemArray)
+            f.TextBox22.Text = New String("p"c, 51)
+            f.Button12.PerformClick()
+            Assert.Contains("Password", Shown.Last())
+            Assert.Equal("pw2", Sql("select password from users where userid = 'carol'").Rows(0)(0))
 
             f.ComboBox16.SelectedItem = "dave"
+            For Each no As String In {"No", "Cancel"}
+                Answer = no
+                f.Button14.PerformClick()
+                Assert.Equal("Are you sure you wish to delete user dave?", Shown.Last())
+                Assert.Equal("dave", f.ComboBox16.Text)
+            Next
+            Answer = "Yes"
             f.Button14.PerformClick()
             Assert.Equal("Are you sure you wish to delete user dave?", Shown(Shown.Count - 2))
             Assert.Equal("User deleted successfully.", Shown.Last())

@@ -42,7 +42,7 @@ Partial Public Class Form1
     Friend WithEvents CheckBox13 As System.Windows.Forms.CheckBox
 
 #End Region
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         cn.Open()
         Dim cm As New SqlCommand()
         cm.Connection = cn

@@ -222,19 +222,19 @@ Partial Public Class Form1
 
         'look for non approved
         Dim testDR As SqlDataReader
-        Dim ALertSting As String = ""
+        Dim AlertString As String = ""
         SelectCmd.CommandText = Replace(SelectCmd.CommandText, "and approved = 1 order by", "and approved <> 1 order by")
         cn.Open()
         SelectCmd.Connection = cn
         testDR = SelectCmd.ExecuteReader
         Do While testDR.Read()
-            ALertSting = ALertSting & testDR("RequestsID") & vbCrLf
+            AlertString = AlertString & testDR("RequestsID") & vbCrLf
         Loop
         cn.Close()
-        If ALertSting <> "" Then
+        If AlertString <> "" Then
             Dim f As New Form2
             f.Show()
-            f.RichTextBox1.Text = ALertSting
+            f.RichTextBox1.Text = AlertString
         End If
         Me.Cursor = Cursors.Default
     End Sub

@@ -43,8 +43,8 @@ Partial Public Class Form1
 
         Panel5.BringToFront()
         Panel5.Enabled = True
-        Dim myx As Label
-        Dim mycombo As Object
+        Dim Lbl As Label
+        Dim inputElement As Object
         Dim c As Integer
         Dim pos As Integer = 1
         ' Clearing first stops controls from earlier visits from piling up.
@@ -58,7 +58,7 @@ Partial Public Class Form1
         ComboBox9.Items.Add("Submit Date")
         ComboBox9.Items.Add("SQL Text")
         Dim mypos As Integer = 25
-        Dim montype As RichTextBox
+        Dim SQLelement As RichTextBox
         Dim cmd As SqlCommand
         Dim curID As Integer = 1
 
@@ -72,11 +72,11 @@ Partial Public Class Form1
             ' The fifth field starts a second column, so the row position goes back to the top
             ' (y=25).
             If pos = 5 Then mypos = 25
-            myx = New Label
+            Lbl = New Label
 
 
             If dr1("FType") = "TextBox" Then
-                mycombo = New TextBox
+                inputElement = New TextBox
                 If dr1("HasValues") = True Then
                     ' A second connection is needed because dr1 still holds an open reader on cn,
                     ' and SqlClient allows only one open reader per connection here.
@@ -87,13 +87,13 @@ Partial Public Class Form1
                     Dim dr2 As SqlDataReader = cmd2.ExecuteReader()
                     While dr2.Read()
                         ' Each row overwrites Text, so only the last FValue read stays in the box.
-                        mycombo.text = dr2("FValue")
+                        inputElement.text = dr2("FValue")
                     End While
                     cn2.Close()
                 End If
 
             ElseIf dr1("FType") = "ComboBox" Then
-                mycombo = New ComboBox
+                inputElement = New ComboBox
 
 
                 If dr1("HasValues") = True Then
@@ -104,36 +104,36 @@ Partial Public Class Form1
                     Dim dr2 As SqlDataReader = cmd2.ExecuteReader()
                     While dr2.Read()
                         ' A ComboBox gets every stored value as a selectable item.
-                        mycombo.Items.Add(dr2("FValue"))
+                        inputElement.Items.Add(dr2("FValue"))
                     End While
                     cn2.Close()
                 End If
             End If
 
-            myx.Size = New Size(100, 15)
-            myx.ForeColor = Color.Black
+            Lbl.Size = New Size(100, 15)
+            Lbl.ForeColor = Color.Black
             ' Fields 1-4 go at x=25/130 and fields 5 on at x=340/445. For example, field 5 sits at
             ' (340,25) and field 6 at (340,50).
             If pos < 5 Then
-                myx.Location = New Point(25, mypos)
+                Lbl.Location = New Point(25, mypos)
             Else
-                myx.Location = New Point(340, mypos)
+                Lbl.Location = New Point(340, mypos)
             End If
 
-            myx.Text = dr1("FCaption")
-            GroupBox1.Controls.Add(myx)
+            Lbl.Text = dr1("FCaption")
+            GroupBox1.Controls.Add(Lbl)
             ComboBox9.Items.Add(dr1("FCaption"))
-            mycombo.Size = New Size(200, 30)
+            inputElement.Size = New Size(200, 30)
             If pos < 5 Then
-                mycombo.Location = New Point(130, mypos)
+                inputElement.Location = New Point(130, mypos)
             Else
-                mycombo.Location = New Point(445, mypos)
+                inputElement.Location = New Point(445, mypos)
             End If
 
             ' curID counts from 1 in FOrder order, so "Input1" is the first field by FOrder, not
             ' the row's ID column.
-            mycombo.Name = "Input" & curID
-            GroupBox1.Controls.Add(mycombo)
+            inputElement.Name = "Input" & curID
+            GroupBox1.Controls.Add(inputElement)
 
             mypos = mypos + 25
             curID = curID + 1
@@ -145,40 +145,40 @@ Partial Public Class Form1
         ' 50, 75, 100, so next is 125). With fewer fields, it takes the next free row.
         If pos > 4 Then mypos = 125
 
-        myx = New Label
+        Lbl = New Label
 
-        myx.Size = New Size(100, 15)
-        myx.ForeColor = Color.Black
-        myx.Location = New Point(25, mypos)
-        myx.Text = "Requested SQL"
+        Lbl.Size = New Size(100, 15)
+        Lbl.ForeColor = Color.Black
+        Lbl.Location = New Point(25, mypos)
+        Lbl.Text = "Requested SQL"
 
-        GroupBox1.Controls.Add(myx)
+        GroupBox1.Controls.Add(Lbl)
 
-        montype = New RichTextBox
-        montype.Name = "SQLCommand"
+        SQLelement = New RichTextBox
+        SQLelement.Name = "SQLCommand"
 
         ' The width follows the panel less 160 px. Left|Right anchoring keeps it stretching when
         ' the panel resizes.
-        montype.Size = New Size(Panel5.Width - 160, 100)
-        montype.Location = New Point(130, mypos)
-        montype.Anchor = AnchorStyles.Left Or AnchorStyles.Right
-        montype.WordWrap = False
-        GroupBox1.Controls.Add(montype)
+        SQLelement.Size = New Size(Panel5.Width - 160, 100)
+        SQLelement.Location = New Point(130, mypos)
+        SQLelement.Anchor = AnchorStyles.Left Or AnchorStyles.Right
+        SQLelement.WordWrap = False
+        GroupBox1.Controls.Add(SQLelement)
 
-        Dim button1 As New Button
-        button1.Name = "InputButton"
-        button1.Text = "Update"
-        button1.ForeColor = Color.Black
+        Dim Button As New Button
+        Button.Name = "InputButton"
+        Button.Text = "Update"
+        Button.ForeColor = Color.Black
 
 
-        button1.Size = New Size(55, 25)
+        Button.Size = New Size(55, 25)
         ' The button sits 10 px under the 100-px-high SQL box and is kept 85 px from the panel's
         ' right edge.
-        button1.Location = New Point(Panel5.Width - 85, mypos + 110)
-        button1.Anchor = AnchorStyles.Right
+        Button.Location = New Point(Panel5.Width - 85, mypos + 110)
+        Button.Anchor = AnchorStyles.Right
 
-        AddHandler button1.Click, AddressOf UpdateButton_Click
-        GroupBox1.Controls.Add(button1)
+        AddHandler Button.Click, AddressOf UpdateButton_Click
+        GroupBox1.Controls.Add(Button)
 
         For c = 0 To GroupBox1.Controls.Count - 1
             GroupBox1.Controls(c).BringToFront()

@@ -52,7 +52,7 @@ Partial Public Class Form1
         cm.ExecuteNonQuery()
         cn.Close()
         If TextBox1.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values1() As String
             cn.Open()
             If TextBox2.Text = "" Then
@@ -81,7 +81,7 @@ Partial Public Class Form1
 
         End If
         If TextBox3.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values2() As String
             cn.Open()
             If TextBox4.Text = "" Then
@@ -109,7 +109,7 @@ Partial Public Class Form1
             End If
         End If
         If TextBox5.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values3() As String
             cn.Open()
             If TextBox6.Text = "" Then
@@ -137,7 +137,7 @@ Partial Public Class Form1
             End If
         End If
         If TextBox7.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values4() As String
             cn.Open()
             If TextBox8.Text = "" Then
@@ -165,7 +165,7 @@ Partial Public Class Form1
             End If
         End If
         If TextBox9.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values5() As String
             cn.Open()
             If TextBox10.Text = "" Then
@@ -193,7 +193,7 @@ Partial Public Class Form1
             End If
         End If
         If TextBox11.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values6() As String
             cn.Open()
             If TextBox12.Text = "" Then
@@ -221,7 +221,7 @@ Partial Public Class Form1
             End If
         End If
         If TextBox13.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values7() As String
             cn.Open()
             If TextBox14.Text = "" Then
@@ -249,7 +249,7 @@ Partial Public Class Form1
             End If
         End If
         If TextBox15.Text <> "" Then
-            Dim i1, i2, i3 As Integer
+            Dim i1 As Integer
             Dim values8() As String
             cn.Open()
             If TextBox16.Text = "" Then
@@ -304,10 +304,10 @@ Partial Public Class Form1
             columnCnt = GroupBox1.Controls.Count - 2
             cnt = GroupBox1.Controls.Count - 1
             For i = 1 To (GroupBox1.Controls.Count - 3) / 2
-                If Not IsDBNull(dr("Field" & CStr(scnt) & "Label")) Then
-                    If GroupBox1.Controls(cnt).Text = dr("Field" & CStr(scnt) & "Label") Then
-                        If Not IsDBNull(dr("Field" & CStr(scnt) & "Value")) Then
-                            GroupBox1.Controls(columnCnt).Text = dr("Field" & CStr(scnt) & "Value")
+                If Not IsDBNull(dr("Field" & scnt & "Label")) Then
+                    If GroupBox1.Controls(cnt).Text = dr("Field" & scnt & "Label") Then
+                        If Not IsDBNull(dr("Field" & scnt & "Value")) Then
+                            GroupBox1.Controls(columnCnt).Text = dr("Field" & scnt & "Value")
                         Else
                             GroupBox1.Controls(columnCnt).Text = ""
                         End If
@@ -358,9 +358,9 @@ Partial Public Class Form1
             dr = cm.ExecuteReader
             dr.Read()
             Do While scnt <> 9 And dr.HasRows
-                If Not IsDBNull(dr("Field" & CStr(scnt) & "Label")) Then
-                    If dr("Field" & CStr(scnt) & "Label") = ComboBox9.Text Then
-                        xf = "Field" & CStr(scnt) & "Value"
+                If Not IsDBNull(dr("Field" & scnt & "Label")) Then
+                    If dr("Field" & scnt & "Label") = ComboBox9.Text Then
+                        xf = "Field" & scnt & "Value"
                         Exit Do
                     End If
                 End If

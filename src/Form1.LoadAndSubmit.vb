@@ -47,28 +47,26 @@ Partial Public Class Form1
             FocusedFont = New Font(e.Font, FontStyle.Regular) ' Font
             Bsh = New SolidBrush(FocusedBackColor) ' Background
             Ftsh = New SolidBrush(FocusedForeColor) ' Font
-            CType(TabControl1.TabPages(Index), TabPage).BackColor = FocusedBackColor 'Page BackColor
+            TabControl1.TabPages(Index).BackColor = FocusedBackColor 'Page BackColor
             Dim TabText As String = TabControl1.TabPages(Index).Text
             Dim rect As Rectangle = New Rectangle(e.Bounds.X + 4, e.Bounds.Y, e.Bounds.Width - 6, e.Bounds.Height) ' Draw the Background
             SF.Alignment = StringAlignment.Center
             e.Graphics.FillRectangle(Bsh, rect)
 
             Dim r As RectangleF = New RectangleF(e.Bounds.X + 1, e.Bounds.Y + 4, e.Bounds.Width, e.Bounds.Height - 4)
-            Dim FocusedF As RectangleF = r
-            e.Graphics.DrawString(TabText, FocusedFont, Ftsh, FocusedF, SF)
+            e.Graphics.DrawString(TabText, FocusedFont, Ftsh, r, SF)
         Else
             FocusedFont = New Font(e.Font, FontStyle.Regular) ' Font
             Bsh = New SolidBrush(NonFocusedBackColor) ' Background
             Ftsh = New SolidBrush(NonFocusedForeColor) ' Font
-            CType(TabControl1.TabPages(Index), TabPage).BackColor = FocusedBackColor 'Page BackColor
+            TabControl1.TabPages(Index).BackColor = FocusedBackColor 'Page BackColor
             Dim TabText As String = TabControl1.TabPages(Index).Text
             Dim rect As Rectangle = New Rectangle(e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width - 1, e.Bounds.Height + 1) ' Draw the Background
             SF.Alignment = StringAlignment.Center
             e.Graphics.FillRectangle(Bsh, rect)
 
             Dim r As RectangleF = New RectangleF(e.Bounds.X, e.Bounds.Y + 4, e.Bounds.Width, e.Bounds.Height - 4)
-            Dim FocusedF As RectangleF = r
-            e.Graphics.DrawString(TabText, FocusedFont, Ftsh, FocusedF, SF)
+            e.Graphics.DrawString(TabText, FocusedFont, Ftsh, r, SF)
         End If
 
         SF.Dispose()
@@ -164,7 +162,6 @@ Partial Public Class Form1
         Dim MySqlCommand As SqlCommand
 
         Dim nf As Integer = 1
-        Dim ns As Integer = 1
         Dim FieldCount As Integer
         Dim l As Integer
 
@@ -173,7 +170,7 @@ Partial Public Class Form1
         'This builds the proper number of paramaters into the update string
         FieldCount = ((GroupBox1.Controls.Count - 3) / 2)
 
-        For l = ns To FieldCount
+        For l = 1 To FieldCount
 
             fields = fields & "Field" & l & "Label = @" & nf & ","
             nf = nf + 1
@@ -319,7 +316,6 @@ Partial Public Class Form1
         Dim inputElement As Object
         Dim Column As Integer = 25
         Dim ef As Integer = 1
-        Dim ef2 As Integer = 1
 
         Dim mySqlCommand As SqlCommand
         Dim myDataReader As SqlDataReader
@@ -398,12 +394,11 @@ Partial Public Class Form1
             Else
                 inputElement.Location = New Point(445, Column)
             End If
-            inputElement.Name = "Input" & ef2
+            inputElement.Name = "Input" & ef
             Panel3.Controls.Add(inputElement)
 
             'Increment variables
             Column = Column + 25
-            ef2 = ef2 + 1
             ef = ef + 1
 
         End While
@@ -449,10 +444,9 @@ Partial Public Class Form1
         Dim InsertParams As String = ""
         Dim mycmd As New SqlCommand
 
-        Dim ns As Integer = 1
 
         'This builds the proper fields into the insert string
-        For l = ns To ((Panel3.Controls.Count - 3) / 2)
+        For l = 1 To ((Panel3.Controls.Count - 3) / 2)
             InsertFields = InsertFields & "Field" & l & "Label,Field" & l & "Value,"
         Next
         'This builds the proper number of paramaters into the insert string
